@@ -16,6 +16,7 @@ Partial Class PrintOrder
     Friend WithEvents ComMonth As System.Windows.Forms.ComboBox
     Friend WithEvents btnPrint As System.Windows.Forms.Button
     Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -30,6 +31,7 @@ Partial Class PrintOrder
         Me.ComMonth = New System.Windows.Forms.ComboBox()
         Me.btnPrint = New System.Windows.Forms.Button()
         Me.btnExit = New System.Windows.Forms.Button()
+        Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
         Me.SuspendLayout()
         '
         'Label1
