@@ -3,32 +3,33 @@
 ' FeeList's jobs, run against the SQL Server stand-in as the README starts it.
 Public Class FeeListTests
 
-    ' Runs a step while closing any message box that it shows; gives the boxes' captions.
-    Public Shared Function Boxes(ByVal steps As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If box.GetType().Name = "MessageBoxForm" Then
-                                            seen.Add(box.Text)
-                                            box.Close()
-                                        End If
-                                    Next
-                                End Sub
-        closer.Start()
-        steps()
-        Application.DoEvents()
-        closer.Stop()
-        Return seen
-    End Function
+    ' Message boxes' captions, as the closer closes them: no test waits on a box.
+    Public Shared Boxes As New List(Of String)
+    <ThreadStatic> Private Shared Closer As Timer
+
+    Private Shared Sub CloseBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If box.GetType().Name = "MessageBoxForm" Then
+                Boxes.Add(box.Text)
+                box.Close()
+            End If
+        Next
+    End Sub
 
     Public Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function
 
     Public Shared Function Opened() As Form
+        If Closer Is Nothing Then
+            Closer = New Timer With {.Interval = 200}
+            AddHandler Closer.Tick, AddressOf CloseBoxes
+            Closer.Start()
+        End If
+        Boxes.Clear()
         Dim fees As New FeeList
-        Assert.Empty(Boxes(Sub() fees.Show()))
+        fees.Show()
+        Assert.Empty(Boxes)
         Return fees
     End Function
 
@@ -54,7 +55,8 @@ Public Class FeeListTests
         Dim fees As Form = Opened()
         Dim id As NumericUpDown = Find(Of NumericUpDown)(fees, "NUDSID")
         Fill(fees, 11, "Asha", "3rd", "100")
-        Assert.Empty(Boxes(Sub() Find(Of Button)(fees, "btnSave").PerformClick()))
+        Find(Of Button)(fees, "btnSave").PerformClick()
+        Assert.Empty(Boxes)
         Assert.Equal(0D, id.Value)
         Assert.Equal("", Find(Of TextBox)(fees, "txtName").Text)
 
@@ -65,7 +67,8 @@ Public Class FeeListTests
         Assert.Equal("100M", Find(Of TextBox)(fees, "txtMarch").Text)
         Find(Of TextBox)(fees, "txtName").Text = "Asha Rani"
         Find(Of TextBox)(fees, "txtMay").Text = "250"
-        Assert.Empty(Boxes(Sub() Find(Of Button)(fees, "btnSave").PerformClick()))
+        Find(Of Button)(fees, "btnSave").PerformClick()
+        Assert.Empty(Boxes)
 
         id.Value = 11
         Assert.Equal("Asha Rani", Find(Of TextBox)(fees, "txtName").Text)
@@ -78,7 +81,7 @@ Public Class FeeListTests
     Public Sub LookUpOfAnIdWithoutRowClearsTheFieldsAndKeepsTheId()
         Dim fees As Form = Opened()
         Fill(fees, 12, "Bilal", "5th", "50")
-        Boxes(Sub() Find(Of Button)(fees, "btnSave").PerformClick())
+        Find(Of Button)(fees, "btnSave").PerformClick()
         Find(Of NumericUpDown)(fees, "NUDSID").Value = 12
         Find(Of NumericUpDown)(fees, "NUDSID").Value = 13
         Assert.Equal(13D, Find(Of NumericUpDown)(fees, "NUDSID").Value)
@@ -95,8 +98,10 @@ Public Class FeeListTests
         Dim second As Form = Opened()
         Fill(first, 14, "Chand", "1st", "10")
         Fill(second, 14, "Dev", "2nd", "20")
-        Assert.Empty(Boxes(Sub() Find(Of Button)(first, "btnSave").PerformClick()))
-        Assert.Equal({"Error!"}, Boxes(Sub() Find(Of Button)(second, "btnSave").PerformClick()))
+        Find(Of Button)(first, "btnSave").PerformClick()
+        Assert.Empty(Boxes)
+        Find(Of Button)(second, "btnSave").PerformClick()
+        Assert.Equal({"Error!"}, Boxes)
         Assert.Equal(14D, Find(Of NumericUpDown)(second, "NUDSID").Value)
         Assert.Equal("Dev", Find(Of TextBox)(second, "txtName").Text)
         first.Close()
@@ -117,7 +122,8 @@ Public Class FeeListTests
     <Fact>
     Public Sub CloseEndsTheWindow()
         Dim fees As Form = Opened()
-        Assert.Empty(Boxes(Sub() Find(Of Button)(fees, "btnClose").PerformClick()))
+        Find(Of Button)(fees, "btnClose").PerformClick()
+        Assert.Empty(Boxes)
         Assert.True(fees.IsDisposed)
     End Sub
 

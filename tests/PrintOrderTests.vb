@@ -18,11 +18,14 @@ Public Class PrintOrderTests
         Dim dialog As Form = Order(fees)
         Dim print As Button = FeeListTests.Find(Of Button)(dialog, "btnPrint")
         FeeListTests.Find(Of ComboBox)(dialog, "ComClass").SelectedItem = "9th"
-        Assert.Equal({"Error!"}, FeeListTests.Boxes(Sub() print.PerformClick()))
+        print.PerformClick()
+        Assert.Equal({"Error!"}, FeeListTests.Boxes)
+        FeeListTests.Boxes.Clear()
 
         FeeListTests.Find(Of ComboBox)(dialog, "ComMonth").SelectedItem = "May"
         Dim started As Date = Date.Now.AddSeconds(-1)
-        Assert.Empty(FeeListTests.Boxes(Sub() print.PerformClick()))
+        print.PerformClick()
+        Assert.Empty(FeeListTests.Boxes)
         Dim folder As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim printed As String = ""
         For wait As Integer = 1 To 120
