@@ -21,7 +21,7 @@ Public Class FeeList
     End Sub
 
     Private Sub FeeList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Sc.ConnectionString = "Data Source=(local);Initial Catalog=Superior;User Id=sa;Password=;"
+        Sc.ConnectionString = Configuration.ConfigurationManager.ConnectionStrings("Superior").ConnectionString
         Try
             Sc.Open()
             Cc.Connection = Sc
@@ -38,7 +38,7 @@ Public Class FeeList
             Me.NUDSID.Focus()
         End If
         Me.txtName.Text = ""
-        Me.ComClass.SelectedItem = ""
+        Me.ComClass.SelectedIndex = -1
         Me.txtApril.Text = ""
         Me.txtMay.Text = ""
         Me.txtJune.Text = ""
@@ -127,7 +127,7 @@ Public Class FeeList
                 ' Item returns Object, and Option Strict Off converts it to text here; a null
                 ' column throws and ends up in the message box.
                 Me.txtName.Text = drFee.Item("SName")
-                Me.ComClass.SelectedItem = drFee.Item("SClass")
+                Me.ComClass.SelectedIndex = Me.ComClass.Items.IndexOf(drFee.Item("SClass"))
                 Me.txtApril.Text = drFee.Item("April")
                 Me.txtMay.Text = drFee.Item("May")
                 Me.txtJune.Text = drFee.Item("June")

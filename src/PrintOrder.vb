@@ -12,7 +12,7 @@ Public Class PrintOrder
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private Sc As New SqlClient.SqlConnection("Data Source=(local);Initial Catalog=Superior;User Id=sa;Password=;")
+    Private Sc As New SqlClient.SqlConnection(Configuration.ConfigurationManager.ConnectionStrings("Superior").ConnectionString)
     Private pLines As New List(Of String())
     Private pLine As Integer
 
