@@ -53,7 +53,7 @@ Partial Class FeeList
     Friend WithEvents txtDecember As System.Windows.Forms.TextBox
     Friend WithEvents txtNovember As System.Windows.Forms.TextBox
     Friend WithEvents txtOctober As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -91,7 +91,7 @@ Partial Class FeeList
         Me.Label10 = New System.Windows.Forms.Label
         Me.Label11 = New System.Windows.Forms.Label
         Me.Label12 = New System.Windows.Forms.Label
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnPrint = New System.Windows.Forms.Button
         Me.GroupBox1.SuspendLayout()
         CType(Me.NUDSID, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -414,12 +414,12 @@ Partial Class FeeList
         Me.Label12.TabIndex = 12
         Me.Label12.Text = "*"
         '
-        'Button1
+        'btnPrint
         '
-        Me.Button1.Location = New System.Drawing.Point(152, 288)
-        Me.Button1.Name = "Button1"
-        Me.Button1.TabIndex = 5
-        Me.Button1.Text = "Print"
+        Me.btnPrint.Location = New System.Drawing.Point(152, 288)
+        Me.btnPrint.Name = "btnPrint"
+        Me.btnPrint.TabIndex = 5
+        Me.btnPrint.Text = "Print"
         '
         'FeeList
         '
@@ -437,7 +437,7 @@ Partial Class FeeList
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnPrint)
         Me.MaximizeBox = False
         Me.Name = "FeeList"
         Me.Text = "Fees List"

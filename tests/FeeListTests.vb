@@ -111,7 +111,7 @@ Public Class FeeListTests
     <Fact>
     Public Sub PrintOpensThePrintOrderDialog()
         Dim fees As Form = Opened()
-        Find(Of Button)(fees, "Button1").PerformClick()
+        Find(Of Button)(fees, "btnPrint").PerformClick()
         Dim order As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) TypeOf f Is PrintOrder)
         Assert.True(order.Visible)
         Assert.Equal("Print Order", order.Text)

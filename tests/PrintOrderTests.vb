@@ -2,7 +2,7 @@
 Public Class PrintOrderTests
 
     Private Shared Function Order(ByVal fees As Form) As Form
-        FeeListTests.Find(Of Button)(fees, "Button1").PerformClick()
+        FeeListTests.Find(Of Button)(fees, "btnPrint").PerformClick()
         Return Application.OpenForms.Cast(Of Form).Last(Function(f) TypeOf f Is PrintOrder)
     End Function
 
