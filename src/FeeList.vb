@@ -30,10 +30,10 @@ Public Class FeeList
         End Try
     End Sub
     ''' <summary>
-    ''' pIV True also resets the SID to 0, which starts a new lookup.
+    ''' pResetSID True also resets the SID to 0, which starts a new lookup.
     ''' </summary>
-    Public Sub initValues(ByVal pIV As Boolean)
-        If pIV Then
+    Public Sub initValues(ByVal pResetSID As Boolean)
+        If pResetSID Then
             Me.NUDSID.Value = 0
             Me.NUDSID.Focus()
         End If
