@@ -12,7 +12,7 @@ Public Class FeeList
 
     End Sub
 
-    Private pFlg As Boolean
+    Private pFound As Boolean
     Private Sc As New SqlClient.SqlConnection
     Private Cc As New SqlClient.SqlCommand
 
@@ -51,7 +51,7 @@ Public Class FeeList
         Me.txtJanuary.Text = ""
         Me.txtFebruary.Text = ""
         Me.txtMarch.Text = ""
-        pFlg = False
+        pFound = False
     End Sub
 
     Private Sub FeeList_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
@@ -69,9 +69,9 @@ Public Class FeeList
         ' The command object is shared with the lookup, so parameters left from an earlier save
         ' are cleared first; otherwise the same names would be added twice.
         Cc.Parameters.Clear()
-        ' pFlg is True only when the current SID loaded an existing row, so a save updates that
+        ' pFound is True only when the current SID loaded an existing row, so a save updates that
         ' row; otherwise it inserts a new one.
-        If pFlg Then
+        If pFound Then
             Cc.CommandText = ("Update Fee Set SName=@SName, SClass =@SClass, " & _
               " April =@April, May =@May, June =@June, " & _
               "July =@July, August =@August, September =@September, " & _
@@ -140,7 +140,7 @@ Public Class FeeList
                 Me.txtJanuary.Text = drFee.Item("January")
                 Me.txtFebruary.Text = drFee.Item("February")
                 Me.txtMarch.Text = drFee.Item("March")
-                pFlg = True
+                pFound = True
             Else
                 ' No row found: clear the fields but keep the typed SID, so a save inserts under
                 ' that number.
